@@ -107,12 +107,12 @@ Public Class frmMain
     Private Sub optGeneric_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optGeneric.CheckedChanged
         If optGeneric.Checked = True Then
             Me.fraRstLib.Visible = True
-            ' The empty restore library check in SetRun applies only in Generic mode, so the Run
-            ' state must be checked again here.
-            SetRun()
         Else
             Me.fraRstLib.Visible = False
         End If
+        ' The empty restore library check in SetRun applies only in Generic mode, so the Run
+        ' state must be checked again here, when Generic is chosen and when it is left.
+        SetRun()
     End Sub
 
     Private Sub txtRstLib_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRstLib.KeyPress
