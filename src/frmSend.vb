@@ -146,11 +146,12 @@ Public Class frmSend
     End Function
 
     ''' <summary>
-    ''' Spliced into remote CL commands, so only letters, digits, $ # @ _ and dot are allowed.
+    ''' Spliced into remote CL commands, so only letters, digits, $ # @ _ and dot are allowed,
+    ''' after one leading asterisk for special values such as *SAVLIB.
     ''' Nothing fails, but an empty string passes because the pattern allows zero characters.
     ''' </summary>
     Private Function IsSafeName(ByVal Name As String) As Boolean
-        Return Name IsNot Nothing AndAlso System.Text.RegularExpressions.Regex.IsMatch(Name, "^[A-Za-z0-9$#@_.]*$")
+        Return Name IsNot Nothing AndAlso System.Text.RegularExpressions.Regex.IsMatch(Name, "^\*?[A-Za-z0-9$#@_.]*$")
     End Function
 
     Private Sub bgWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgWorker.DoWork
