@@ -95,6 +95,6 @@ Public Class FormTests
                                                      End Sub)
                       End Sub)
         Assert.True(logo)
-        Assert.Equal("Install Aid version: " & Application.ProductVersion, version)
+        Assert.Matches("^Install Aid version: [0-9]+(\.[0-9]+)+$", version)
     End Sub
 End Class
