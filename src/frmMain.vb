@@ -225,6 +225,7 @@ Public Class frmMain
 
         ' This blocks until frmSend is closed.
         form.ShowDialog()
+        form.Dispose()
 
         ' After a run, pressing Enter triggers Exit instead of Run.
         Me.AcceptButton = cmdExit
@@ -276,6 +277,7 @@ Public Class frmMain
     Private Sub AboutInstallAidToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutInstallAidToolStripMenuItem.Click
         Dim Form As New frmAbout
         Form.ShowDialog()
+        Form.Dispose()
 
     End Sub
 End Class
