@@ -204,6 +204,7 @@ Public Class frmMain
         If File.Exists(txtFile.Text) = False Then
             sMsg = "Save file " & txtFile.Text & " not found."
             MsgBox(sMsg, MsgBoxStyle.Critical, "File Not Found")
+            form.Dispose()
             Exit Sub
         End If
 
@@ -220,7 +221,7 @@ Public Class frmMain
         If iLen Mod 528 Then
             sMsg = "Invalid byte count. The specified file may not be a valid iSeries save file. Do you want to continue?"
             Response = MsgBox(sMsg, MsgBoxStyle.OkCancel, "Are You Sure?")
-            If Response = MsgBoxResult.Cancel Then Exit Sub
+            If Response = MsgBoxResult.Cancel Then form.Dispose() : Exit Sub
         End If
 
         ' This blocks until frmSend is closed.

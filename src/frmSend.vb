@@ -315,6 +315,7 @@ Public Class frmSend
             fOut.description = "Operation cancelled."
             fOut.color = Drawing.Color.Red
             bgWorker.ReportProgress(0, fOut)
+            ftpControl.Disconnect()
             Exit Sub
         End If
 
