@@ -49,7 +49,7 @@ Partial Class frmMain
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.TopicsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator
-        Me.ZalraVikWebSitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ZalraVikWebSiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.AboutInstallAidToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
         Me.txtRstLib = New System.Windows.Forms.TextBox
@@ -281,7 +281,7 @@ Partial Class frmMain
         '
         'HelpToolStripMenuItem
         '
-        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TopicsToolStripMenuItem, Me.ToolStripMenuItem2, Me.ZalraVikWebSitToolStripMenuItem, Me.AboutInstallAidToolStripMenuItem})
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TopicsToolStripMenuItem, Me.ToolStripMenuItem2, Me.ZalraVikWebSiteToolStripMenuItem, Me.AboutInstallAidToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
         Me.HelpToolStripMenuItem.Text = "&Help"
@@ -297,11 +297,11 @@ Partial Class frmMain
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
         Me.ToolStripMenuItem2.Size = New System.Drawing.Size(159, 6)
         '
-        'ZalraVikWebSitToolStripMenuItem
+        'ZalraVikWebSiteToolStripMenuItem
         '
-        Me.ZalraVikWebSitToolStripMenuItem.Name = "ZalraVikWebSitToolStripMenuItem"
-        Me.ZalraVikWebSitToolStripMenuItem.Size = New System.Drawing.Size(162, 22)
-        Me.ZalraVikWebSitToolStripMenuItem.Text = "&Web Site"
+        Me.ZalraVikWebSiteToolStripMenuItem.Name = "ZalraVikWebSiteToolStripMenuItem"
+        Me.ZalraVikWebSiteToolStripMenuItem.Size = New System.Drawing.Size(162, 22)
+        Me.ZalraVikWebSiteToolStripMenuItem.Text = "&Web Site"
         '
         'AboutInstallAidToolStripMenuItem
         '
@@ -498,7 +498,7 @@ Partial Class frmMain
     Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TopicsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ZalraVikWebSitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZalraVikWebSiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutInstallAidToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
     Friend WithEvents chkEncrypt As System.Windows.Forms.CheckBox

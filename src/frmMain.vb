@@ -271,7 +271,7 @@ Public Class frmMain
         Process.Start(Application.StartupPath & "\Install_Aid.chm")
     End Sub
 
-    Private Sub ZalraVikWebSitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZalraVikWebSitToolStripMenuItem.Click
+    Private Sub ZalraVikWebSiteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZalraVikWebSiteToolStripMenuItem.Click
         Process.Start("http://www.vendor-site.example")
     End Sub
 
