@@ -158,7 +158,7 @@ Public Class frmSend
         Dim success As Boolean
         Dim cmd As String
         Dim cmdParm As String
-        Dim SaveStyle As String
+        Dim Savf As String
         Dim JobLogFilePC As String = Application.UserAppDataPath & "\joblog.txt"
         Dim ParmsIn As FtpIn
 
@@ -211,48 +211,48 @@ Public Class frmSend
             Dim FailReason As Integer
             FailReason = ftpControl.ConnectFailReason
             fOut = New FtpOut
-            Dim m_Message As String
-            m_Message = ""
+            Dim Reason As String
+            Reason = ""
             ' Codes reported by Chilkat. Any other code gets only the general message.
             Select Case ftpControl.ConnectFailReason
                 Case 1
-                    m_Message = "  (Empty host name.)"
+                    Reason = "  (Empty host name.)"
                 Case 2
-                    m_Message = "  (DNS lookup failed.)"
+                    Reason = "  (DNS lookup failed.)"
                 Case 3
-                    m_Message = "  (DNS timeout.)"
+                    Reason = "  (DNS timeout.)"
                 Case 4
-                    m_Message = "  (Aborted by application.)"
+                    Reason = "  (Aborted by application.)"
                 Case 5
-                    m_Message = "  (Internal failure.)"
+                    Reason = "  (Internal failure.)"
                 Case 6
-                    m_Message = "  (Connect Timed Out.)"
+                    Reason = "  (Connect Timed Out.)"
                 Case 7
-                    m_Message = "  (Connect Rejected or failed for some other reason.)"
+                    Reason = "  (Connect Rejected or failed for some other reason.)"
                 Case 100
-                    m_Message = "  (SSL: Internal schannel error.)"
+                    Reason = "  (SSL: Internal schannel error.)"
                 Case 101
-                    m_Message = "  (SSL: Failed to create credentials.)"
+                    Reason = "  (SSL: Failed to create credentials.)"
                 Case 102
-                    m_Message = "  (SSL: Failed to send initial message to proxy.)"
+                    Reason = "  (SSL: Failed to send initial message to proxy.)"
                 Case 103
-                    m_Message = "  (SSL: Handshake failed.)"
+                    Reason = "  (SSL: Handshake failed.)"
                 Case 104
-                    m_Message = "  (SSL: Failed to obtain remote certificate.)"
+                    Reason = "  (SSL: Failed to obtain remote certificate.)"
                 Case 105
-                    m_Message = "  (SSL: Failed to verify server certificate.)"
+                    Reason = "  (SSL: Failed to verify server certificate.)"
                 Case 106
-                    m_Message = "  (SSL: Server certificate requirement failed.)"
+                    Reason = "  (SSL: Server certificate requirement failed.)"
                 Case 200
-                    m_Message = "  (Connected, but failed to receive greeting from FTP server.)"
+                    Reason = "  (Connected, but failed to receive greeting from FTP server.)"
                 Case 201
-                    m_Message = "  (Failed to do AUTH TLS or AUTH SSL.)"
+                    Reason = "  (Failed to do AUTH TLS or AUTH SSL.)"
                 Case 300
-                    m_Message = "  (Another asynch FTP operation is in progress.  Cannot connect now.)"
+                    Reason = "  (Another asynch FTP operation is in progress.  Cannot connect now.)"
                 Case 301
-                    m_Message = "  (Login failure.)"
+                    Reason = "  (Login failure.)"
             End Select
-            fOut.description = "Connection error. Check the host name, port, user ID, password and encryption settings. Then try again." & m_Message
+            fOut.description = "Connection error. Check the host name, port, user ID, password and encryption settings. Then try again." & Reason
             fOut.color = Drawing.Color.Red
             bgWorker.ReportProgress(0, fOut)
             Exit Sub
@@ -445,11 +445,11 @@ Public Class frmSend
         cmdParm = If(ParmsIn.InstallOpt = FtpIn.InstallOptType.Custom, "*YES", "*GEN")
         ' Pads or cuts to exactly 10 characters, e.g. "MYSAVF" becomes "MYSAVF" plus 4 blanks, and
         ' a 12-character name loses its last 2.
-        SaveStyle = Microsoft.VisualBasic.Left(ParmsIn.Savf & Space(10), 10)
+        Savf = Microsoft.VisualBasic.Left(ParmsIn.Savf & Space(10), 10)
         Dim SavfLib As String = Microsoft.VisualBasic.Left(ParmsIn.SavfLib & Space(10), 10)
         Dim RstLib As String = Microsoft.VisualBasic.Left(ParmsIn.RstLib & Space(10), 10)
         cmd = cmd & Space(20) & "RSFSRV    "
-        cmd = cmd & Space(698) & SaveStyle & SavfLib
+        cmd = cmd & Space(698) & Savf & SavfLib
         cmd = cmd & " " & cmdParm & RstLib & Space(10)
         cmd = cmd & "' 'a' 'b')"
         ' The call blocks until the remote install ends, so the idle timeout is 15 minutes. Events
@@ -521,16 +521,16 @@ Public Class frmSend
     ''' reports the cancel line once per form instance.
     ''' </summary>
     Private Sub ftpControl_OnAbortCheck(ByVal sender As Object, ByVal args As Chilkat.AbortCheckEventArgs) Handles ftpControl.OnAbortCheck
-        Static logControl As Boolean = False
+        Static cancelReported As Boolean = False
 
-        If bgWorker.CancellationPending AndAlso Not logControl Then
+        If bgWorker.CancellationPending AndAlso Not cancelReported Then
             Dim fOut As New FtpOut
             fOut.description = "Operation cancelled."
             fOut.color = Drawing.Color.Red
             fOut.style = ProgressBarStyle.Continuous
             bgWorker.ReportProgress(0, fOut)
             args.Abort = True
-            logControl = True
+            cancelReported = True
         End If
     End Sub
 End Class
