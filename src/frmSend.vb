@@ -208,8 +208,6 @@ Public Class frmSend
         success = ftpControl.Connect()
 
         If Not success Then
-            Dim FailReason As Integer
-            FailReason = ftpControl.ConnectFailReason
             fOut = New FtpOut
             Dim Reason As String
             Reason = ""
